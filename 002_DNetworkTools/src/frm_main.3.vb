@@ -7,6 +7,30 @@ Partial Public Class frm_main
 
 #Region " Variables (SensePanel) "
 
+    Private spnl_moreitem_general As SensePanelMoreItem
+    Private entered_ipv4_dotted_decimal As String
+    ''' <summary>
+    ''' The number of child levels open, less one: -1 is the top level.
+    ''' </summary>
+    Private _childLevel As Integer = -1
+    Private icon_go As System.Drawing.Image
+    Private spnl_textboxitem_ipv4_decimal As SensePanelTextboxItem
+    Private spnl_textboxitem_ipv4_hexadecimal As SensePanelTextboxItem
+    Private spnl_textboxitem_ipv4_dotted_hexadecimal As SensePanelTextboxItem
+    Private spnl_textboxitem_ipv4_dotted_binary As SensePanelTextboxItem
+    Private spnl_textboxitem_ipv4_binary As SensePanelTextboxItem
+    Private spnl_textboxitem_ipv4_first_octet_range As SensePanelTextboxItem
+    Private spnl_textboxitem_ipv4_address_address_default As SensePanelTextboxItem
+    Private spnl_textboxitem_ipv4_address_address_range As SensePanelTextboxItem
+    Private spnl_textboxitem_ipv4_address_address_mask As SensePanelTextboxItem
+    Private spnl_textboxitem_ipv4_address_bit_usage As SensePanelTextboxItem
+    Private spnl_textboxitem_ipv4_address_rfc As SensePanelTextboxItem
+    Private spnl_textboxitem_ipv4_address_description As SensePanelTextboxItem
+    Private spnl_textboxitem_ipv4_address_cidr_network_route As SensePanelTextboxItem
+    Private spnl_textboxitem_ipv4_address_net_cidr_notation As SensePanelTextboxItem
+    Private spnl_textboxitem_ipv4_address_cidr_address_range As SensePanelTextboxItem
+    Private spnl_comboitem_ipv4_address_names As SensePanelComboItem
+    Private spnl_buttonitem_ipv4_ping_ip As SensePanelButtonItem
     Private spnl_textboxitem_ipv4_dotted_decimal As SensePanelTextboxItem
     Private spnl_textboxitem_ipv4_network_address As SensePanelTextboxItem
     Private spnl_textboxitem_ipv4_first_address As SensePanelTextboxItem
