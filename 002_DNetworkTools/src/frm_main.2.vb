@@ -323,12 +323,12 @@ Partial Public Class frm_main
                         ' a real mask is chosen.
                         If Not spnl_comboitem_ipv4_address_wildcard_mask.SelectedValue = "select_mask" Then
 
-                            ' Here the wildcard combo's text, not the mask-bits text, is passed to
+                            ' Here the wildcard combo's value, the prefix length, is passed to
                             ' GetIPv4SubnetDetails.
-                            spnl_textboxitem_ipv4_network_address.Text = IPAddress.Parse(spnl_textboxitem_ipv4_dotted_decimal.Text).GetIPv4SubnetDetails(spnl_comboitem_ipv4_address_wildcard_mask.SelectedText).NetworkAddress
-                            spnl_textboxitem_ipv4_first_address.Text = IPAddress.Parse(spnl_textboxitem_ipv4_dotted_decimal.Text).GetIPv4SubnetDetails(spnl_comboitem_ipv4_address_wildcard_mask.SelectedText).FirstIP
-                            spnl_textboxitem_ipv4_last_address.Text = IPAddress.Parse(spnl_textboxitem_ipv4_dotted_decimal.Text).GetIPv4SubnetDetails(spnl_comboitem_ipv4_address_wildcard_mask.SelectedText).LastIP
-                            spnl_textboxitem_ipv4_broadcast_address.Text = IPAddress.Parse(spnl_textboxitem_ipv4_dotted_decimal.Text).GetIPv4SubnetDetails(spnl_comboitem_ipv4_address_wildcard_mask.SelectedText).BroadcastAddress
+                            spnl_textboxitem_ipv4_network_address.Text = IPAddress.Parse(spnl_textboxitem_ipv4_dotted_decimal.Text).GetIPv4SubnetDetails(spnl_comboitem_ipv4_address_wildcard_mask.SelectedValue).NetworkAddress
+                            spnl_textboxitem_ipv4_first_address.Text = IPAddress.Parse(spnl_textboxitem_ipv4_dotted_decimal.Text).GetIPv4SubnetDetails(spnl_comboitem_ipv4_address_wildcard_mask.SelectedValue).FirstIP
+                            spnl_textboxitem_ipv4_last_address.Text = IPAddress.Parse(spnl_textboxitem_ipv4_dotted_decimal.Text).GetIPv4SubnetDetails(spnl_comboitem_ipv4_address_wildcard_mask.SelectedValue).LastIP
+                            spnl_textboxitem_ipv4_broadcast_address.Text = IPAddress.Parse(spnl_textboxitem_ipv4_dotted_decimal.Text).GetIPv4SubnetDetails(spnl_comboitem_ipv4_address_wildcard_mask.SelectedValue).BroadcastAddress
 
                         Else
 

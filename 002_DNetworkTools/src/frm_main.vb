@@ -833,7 +833,7 @@ Partial Public Class frm_main
                 Me.spnl_comboitem_ipv4_address_mask_bits.Items.Add(New StedySoft.SenseSDK.SensePanelComboItem.Item("3", "3"))
                 Me.spnl_comboitem_ipv4_address_mask_bits.Items.Add(New StedySoft.SenseSDK.SensePanelComboItem.Item("4", "4"))
                 Me.spnl_comboitem_ipv4_address_mask_bits.Items.Add(New StedySoft.SenseSDK.SensePanelComboItem.Item("5", "5"))
-                Me.spnl_comboitem_ipv4_address_mask_bits.Items.Add(New StedySoft.SenseSDK.SensePanelComboItem.Item("6", ""))
+                Me.spnl_comboitem_ipv4_address_mask_bits.Items.Add(New StedySoft.SenseSDK.SensePanelComboItem.Item("6", "6"))
                 Me.spnl_comboitem_ipv4_address_mask_bits.Items.Add(New StedySoft.SenseSDK.SensePanelComboItem.Item("7", "7"))
                 Me.spnl_comboitem_ipv4_address_mask_bits.Items.Add(New StedySoft.SenseSDK.SensePanelComboItem.Item("8", "8"))
                 Me.spnl_comboitem_ipv4_address_mask_bits.Items.Add(New StedySoft.SenseSDK.SensePanelComboItem.Item("9", "9"))
