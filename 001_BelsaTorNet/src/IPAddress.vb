@@ -455,9 +455,9 @@ Public Class IPAddress
             ' Moving a broad range upward would hide every narrower Case below it.
             Select Case ipLong
                 Case 0
-                    iPAddressDetails = GetIPv4ClassDetail(NetworkTypes.IPv4ClassNames.address_this_network)
-                Case 1
                     iPAddressDetails = GetIPv4ClassDetail(NetworkTypes.IPv4ClassNames.address_this_host)
+                Case 1 To 16777215
+                    iPAddressDetails = GetIPv4ClassDetail(NetworkTypes.IPv4ClassNames.address_this_network)
                 Case 167772160 To 184549375
                     iPAddressDetails = GetIPv4ClassDetail(NetworkTypes.IPv4ClassNames.address_private_class_a_range)
                 Case 2886729728 To 2887778303
