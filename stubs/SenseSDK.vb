@@ -60,6 +60,7 @@ Namespace StedySoft.SenseSDK
             ' Rows docked to the top stack up from the last one added, so they go in backwards.
             For index As Integer = rows.Count - 1 To 0 Step -1
                 Controls.Add(DirectCast(rows(index), Control))
+                DirectCast(rows(index), Control).TabIndex = index
             Next
             ResumeLayout()
         End Sub
