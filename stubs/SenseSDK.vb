@@ -136,10 +136,13 @@ Namespace StedySoft.SenseSDK
 
         Private ReadOnly _caption As New Label With {.Dock = DockStyle.Top, .Height = 18}
 
-        Protected Sub New(ByVal name As String, ByVal editor As Control)
+        Protected Sub New(ByVal name As String)
             Me.Name = name
             Dock = DockStyle.Top
             Padding = New Padding(6, 2, 6, 4)
+        End Sub
+
+        Protected Sub AddEditor(ByVal editor As Control)
             Height = _caption.Height + editor.Height + Padding.Vertical
             editor.Dock = DockStyle.Fill
             Controls.Add(editor)
@@ -171,17 +174,13 @@ Namespace StedySoft.SenseSDK
     Public Class SensePanelTextboxItem
         Inherits SensePanelItemBase
 
-        Public ReadOnly Property Textbox As System.Windows.Forms.TextBox
+        Public ReadOnly Property Textbox As New System.Windows.Forms.TextBox
 
         Public Sub New(ByVal name As String)
-            Me.New(name, New System.Windows.Forms.TextBox())
-        End Sub
-
-        Private Sub New(ByVal name As String, ByVal box As System.Windows.Forms.TextBox)
-            MyBase.New(name, box)
-            Textbox = box
-            AddHandler box.KeyPress, Sub(sender, e) OnKeyPress(e)
-            AddHandler box.TextChanged, Sub(sender, e) OnTextChanged(e)
+            MyBase.New(name)
+            AddEditor(Textbox)
+            AddHandler Textbox.KeyPress, Sub(sender, e) OnKeyPress(e)
+            AddHandler Textbox.TextChanged, Sub(sender, e) OnTextChanged(e)
         End Sub
 
         Public Overrides Property Text As String
@@ -236,16 +235,12 @@ Namespace StedySoft.SenseSDK
         ''' </summary>
         Public Event OnSelectedValueChanged(ByVal sender As Object, ByVal value As Object)
 
-        Private ReadOnly _combo As ComboBox
+        Private ReadOnly _combo As New ComboBox With {.DropDownStyle = ComboBoxStyle.DropDownList}
 
         Public Sub New(ByVal name As String)
-            Me.New(name, New ComboBox With {.DropDownStyle = ComboBoxStyle.DropDownList})
-        End Sub
-
-        Private Sub New(ByVal name As String, ByVal combo As ComboBox)
-            MyBase.New(name, combo)
-            _combo = combo
-            AddHandler combo.SelectedIndexChanged, Sub(sender, e) RaiseEvent OnSelectedValueChanged(Me, SelectedValue)
+            MyBase.New(name)
+            AddEditor(_combo)
+            AddHandler _combo.SelectedIndexChanged, Sub(sender, e) RaiseEvent OnSelectedValueChanged(Me, SelectedValue)
         End Sub
 
         Public ReadOnly Property Items As ComboBox.ObjectCollection
@@ -291,15 +286,11 @@ Namespace StedySoft.SenseSDK
     Public Class SensePanelNumericItem
         Inherits SensePanelItemBase
 
-        Private ReadOnly _numeric As NumericUpDown
+        Private ReadOnly _numeric As New NumericUpDown()
 
         Public Sub New(ByVal name As String)
-            Me.New(name, New NumericUpDown())
-        End Sub
-
-        Private Sub New(ByVal name As String, ByVal numeric As NumericUpDown)
-            MyBase.New(name, numeric)
-            _numeric = numeric
+            MyBase.New(name)
+            AddEditor(_numeric)
         End Sub
 
         Public Property PrimaryText As String
@@ -348,16 +339,12 @@ Namespace StedySoft.SenseSDK
 
         Public Shadows Event OnClick(ByVal sender As Object)
 
-        Private ReadOnly _button As Button
+        Private ReadOnly _button As New Button()
 
         Public Sub New(ByVal name As String)
-            Me.New(name, New Button())
-        End Sub
-
-        Private Sub New(ByVal name As String, ByVal button As Button)
-            MyBase.New(name, button)
-            _button = button
-            AddHandler button.Click, Sub(sender, e) RaiseEvent OnClick(Me)
+            MyBase.New(name)
+            AddEditor(_button)
+            AddHandler _button.Click, Sub(sender, e) RaiseEvent OnClick(Me)
         End Sub
 
         Public Overrides Property Text As String
