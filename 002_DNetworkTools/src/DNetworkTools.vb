@@ -130,6 +130,8 @@ Partial Public Class frm_main
             dwAddress = BelsaTor.Net.IPAddress.Parse(ipAddress).Address
         Catch ex As Exception
             spnl_textboxitem_ipv4_ping_results.Text += vbCrLf + "Error: Invalid address"
+            IcmpCloseHandle(h)
+            LocalFree(mReplyData)
             Exit Sub
         End Try
         Dim DestinationAddress As UInteger
@@ -157,18 +159,18 @@ Partial Public Class frm_main
             If ReplySize = 0 Then
                 ICMP_Status = GetLastError()
                 If ICMP_Status <> 11010 Then
-
+                    spnl_textboxitem_ipv4_ping_results.Text += vbCrLf + "Error: " & CType(ICMP_Status, IPStatus).ToString()
                 End If
             End If
-            ' Only status 11010 is reported as a timeout. Every other outcome prints the fields
-            ' read from the reply buffer.
-            If ICMP_Status <> 11010 Then
+            ' Status 11010 is reported as a timeout and any other failure as its error above. Only
+            ' a reply prints the fields read from the reply buffer.
+            If ICMP_Status = 0 Then
                 spnl_textboxitem_ipv4_ping_results.Text += vbCrLf + String.Format( _
                                                     "RTT: {0}, Data Size: {1}; TTL: {2}", _
                                                     ICMP_REPLY.RoundTripTime, _
                                                     ICMP_REPLY.DataSize, _
                                                     ICMP_REPLY.Ttl)
-            Else
+            ElseIf ICMP_Status = 11010 Then
                 spnl_textboxitem_ipv4_ping_results.Text += vbCrLf + "Request timed out"
 
             End If
