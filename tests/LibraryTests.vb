@@ -121,6 +121,7 @@ Public Class LibraryTests
         Assert.Equal("255.255.240.0", BelsaTor.Net.SubnetMask.Parse("255.255.240.0").ToString())
         Assert.Equal(&HF0FFFFL, BelsaTor.Net.SubnetMask.Parse("255.255.240.0").Address)
         Assert.True(BelsaTor.Net.SubnetMask.TryParse("128.0.0.0"))
+        Assert.Equal("0.0.0.0", BelsaTor.Net.SubnetMask.Parse("0.0.0.0").ToString())
         Assert.Throws(Of ArgumentNullException)(Function() BelsaTor.Net.SubnetMask.Parse(""))
         Assert.Throws(Of FormatException)(Function() BelsaTor.Net.SubnetMask.Parse("255.255.0.255"))
     End Sub

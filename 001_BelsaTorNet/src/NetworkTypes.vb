@@ -174,9 +174,8 @@ Public Class SubnetMask
     ''' </summary>
     ''' <param name="newAddress">The address of new Subnet Mask.</param>
     Public Sub New(ByVal newAddress As Long)
-        ' For a Long, Nothing compares equal to 0, so a mask value of zero is rejected here
-        ' with ArgumentNullException.
-        If newAddress = Nothing Then
+        ' For a Long, Nothing compares equal to 0, so zero, the valid /0 mask, is let through.
+        If newAddress = Nothing And Not (newAddress = 0) Then
             Throw New ArgumentNullException("newAddress is null.")
         End If
         sm_Address = newAddress
