@@ -33,9 +33,9 @@ Public Class LibraryTests
         Assert.Throws(Of FormatException)(Function() BinaryEx.Parse("102"))
         Assert.Throws(Of FormatException)(Function() OctalEx.Parse("18"))
         Assert.Throws(Of FormatException)(Function() HexEx.Parse("0x1f"))
-        ' A binary string that starts with a letter throws instead of answering False.
         Assert.False(BinaryEx.TryParse("1a"))
-        Assert.Throws(Of FormatException)(Function() BinaryEx.TryParse("a1"))
+        Assert.False(BinaryEx.TryParse("a1"))
+        Assert.False(HexEx.TryParse(""))
     End Sub
 
     <Fact>
@@ -58,9 +58,9 @@ Public Class LibraryTests
     End Sub
 
     <Fact>
-    Public Sub IPAddressEx_AcceptsAnyDottedQuadInsideTheTextAndRefusesTheRest()
+    Public Sub IPAddressEx_AcceptsOnlyAWholeDottedQuad()
         Assert.True(IPAddressEx.TryParse("001.2.3.255"))
-        Assert.True(IPAddressEx.TryParse("1.2.3.4.5"))
+        Assert.False(IPAddressEx.TryParse("1.2.3.4.5"))
         Assert.False(IPAddressEx.TryParse("1.2.3.256"))
         Assert.False(IPAddressEx.TryParse("1.2.3"))
         Assert.Throws(Of ArgumentNullException)(Function() IPAddressEx.Parse(""))
@@ -77,6 +77,7 @@ Public Class LibraryTests
         Assert.Equal("0377.0377.0360.0000", mask.ToOctal(4, "0"c, "."))
         Assert.Equal("0", SubnetMaskEx.Parse("0.0.0.0").ToSubnetNumber())
         Assert.False(SubnetMaskEx.TryParse("255.255.255.1"))
+        Assert.False(SubnetMaskEx.TryParse(""))
         Assert.Throws(Of FormatException)(Function() SubnetMaskEx.Parse("255.0.255.0"))
         Assert.Throws(Of ArgumentNullException)(Function() SubnetMaskEx.Parse(""))
     End Sub
@@ -100,7 +101,7 @@ Public Class LibraryTests
         Assert.Equal("255.255.255.255", SubnetNumberEx.Parse(32).ToSubnetMask())
         Assert.Equal("00011000", SubnetNumberEx.Parse(24).ToBinary())
         Assert.Equal("1a", SubnetNumberEx.Parse(26).ToHex())
-        Assert.Equal("30", SubnetNumberEx.Parse(24).ToOctal())
+        Assert.Equal("0030", SubnetNumberEx.Parse(24).ToOctal())
         Assert.Throws(Of FormatException)(Function() SubnetNumberEx.Parse(33))
         Assert.Throws(Of Exception)(Function() New SubnetNumberEx(33).ToSubnetMask())
     End Sub

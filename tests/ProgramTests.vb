@@ -63,6 +63,10 @@ Public Class ProgramTests
             Assert.Equal("300.1.1.15", ui.Read("spnl_textboxitem_ipv4_dotted_decimal"))
             Assert.Equal("Invalid IP Entered", ui.Read("spnl_textboxitem_ipv4_decimal"))
             Assert.Equal("", ui.Read("spnl_textboxitem_ipv4_hexadecimal"))
+
+            ' Pasted text with a fifth part is refused too.
+            ui.Row(Of SensePanelTextboxItem)("spnl_textboxitem_ipv4_dotted_decimal").Textbox.Text = "10.0.0.1.5"
+            Assert.Equal("Invalid IP Entered", ui.Read("spnl_textboxitem_ipv4_decimal"))
         End Using
     End Sub
 

@@ -32,10 +32,10 @@ Public Class BinaryEx
     End Function
 
     Public Shared Function TryParse(ByVal binaryString As String) As Boolean
-        If binaryString = Nothing Then Throw New ArgumentNullException("binaryString is null.")
-        ' The string narrows to its first character, so input starting with a letter throws
-        ' FormatException instead of returning False.
-        If Char.IsLetter(binaryString) Then Throw New FormatException("binaryString is not a valid.")
+        If binaryString = Nothing Then Return False
+        ' The string narrows to its first character, so input starting with a letter is refused
+        ' here.
+        If Char.IsLetter(binaryString) Then Return False
         Try
             Dim pattern As String = "^[01]+$"
             Dim reg_ex As New System.Text.RegularExpressions.Regex(pattern)

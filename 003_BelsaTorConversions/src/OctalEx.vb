@@ -30,7 +30,7 @@ Public Class OctalEx
     End Function
 
     Public Shared Function TryParse(ByVal octalString As String) As Boolean
-        If octalString = Nothing Then Throw New ArgumentNullException("octalString is null.")
+        If octalString = Nothing Then Return False
         Try
             Dim pattern As String = "^[0-7]+$"
             Dim reg_ex As New System.Text.RegularExpressions.Regex(pattern)

@@ -60,7 +60,7 @@ Public Shared Function TryParse(ByVal smString As String) As Boolean
 
     If smString = Nothing Then
 
-        Throw New ArgumentNullException("smString is null.")
+        Return False
 
     End If
 

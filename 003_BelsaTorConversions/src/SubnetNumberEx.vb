@@ -60,7 +60,7 @@ Public Class SubnetNumberEx
     End Function
     Overridable Function ToOctal(Optional ByVal PadLeft As Integer = 4, Optional ByVal PadChar As Char = "0"c, Optional ByVal separatorChar As String = "") As String
         Try
-            Return Convert.ToString(CLng(sn_Value), 8).ToString()
+            Return Convert.ToString(CLng(sn_Value), 8).PadLeft(PadLeft, PadChar)
         Catch ex As Exception
             Throw New Exception(ex.Message)
         End Try

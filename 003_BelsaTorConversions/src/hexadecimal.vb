@@ -31,7 +31,7 @@ Public Class HexEx
     End Function
 
     Public Shared Function TryParse(ByVal hexString As String) As Boolean
-        If hexString = Nothing Then Throw New ArgumentNullException("binaryString is null.")
+        If hexString = Nothing Then Return False
         Try
             Dim pattern As String = "^[a-fA-F0-9]+$"
             Dim reg_ex As New System.Text.RegularExpressions.Regex(pattern)
@@ -115,14 +115,14 @@ Public Class IPAddressEx
     End Function
 
     Public Shared Function TryParse(ByVal ipString As String) As Boolean
-        If ipString = Nothing Then Throw New ArgumentNullException("ipString is null.")
+        If ipString = Nothing Then Return False
         Try
-            ' There are no ^ or $ anchors. Any dotted quad with word boundaries around it matches,
-            ' so "1.2.3.4.5" passes. Each part is 0–255 and may carry leading zeros, as in "001".
-            Dim pattern As String = "\b(25[0-5]|2[0-4][0-9]|[01]?[0-9][0-9]?)\." & _
+            ' The whole text must be one dotted quad, so "1.2.3.4.5" fails. Each part is 0–255 and
+            ' may carry leading zeros, as in "001".
+            Dim pattern As String = "^(25[0-5]|2[0-4][0-9]|[01]?[0-9][0-9]?)\." & _
                                     "(25[0-5]|2[0-4][0-9]|[01]?[0-9][0-9]?)\." & _
                                     "(25[0-5]|2[0-4][0-9]|[01]?[0-9][0-9]?)\." & _
-                                    "(25[0-5]|2[0-4][0-9]|[01]?[0-9][0-9]?)\b"
+                                    "(25[0-5]|2[0-4][0-9]|[01]?[0-9][0-9]?)$"
             Dim reg_ex As New System.Text.RegularExpressions.Regex(pattern)
             TryParse = reg_ex.IsMatch(ipString)
         Catch ex As Exception
