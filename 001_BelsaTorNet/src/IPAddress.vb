@@ -90,16 +90,16 @@ Public Class IPAddress
             Dim byt4 As Long
             ' Indexes 0 to 3 are read without a count check, so this relies on TryParse having
             ' accepted exactly four dot-separated parts.
-            Dim ipStringSeparator As New ArrayList(ipString.Split(".".ToCharArray))
+            Dim ipOctets As New ArrayList(ipString.Split(".".ToCharArray))
 
             ' Convert them one by one to set 8-bit uints
-            byt1 = CLng(LongEx.Parse(CLng(ipStringSeparator(0))).ToBinary(8, "0"c))
+            byt1 = CLng(LongEx.Parse(CLng(ipOctets(0))).ToBinary(8, "0"c))
             ' As with byt1, the octet's binary digits are read back as a decimal Long. For
             ' example, 5 becomes "00000101" and then 101. The leading zeros lost here are
             ' restored by PadLeft when the string is assembled below.
-            byt2 = CLng(LongEx.Parse(CLng(ipStringSeparator(1))).ToBinary(8, "0"c))
-            byt3 = CLng(LongEx.Parse(CLng(ipStringSeparator(2))).ToBinary(8, "0"c))
-            byt4 = CLng(LongEx.Parse(CLng(ipStringSeparator(3))).ToBinary(8, "0"c))
+            byt2 = CLng(LongEx.Parse(CLng(ipOctets(1))).ToBinary(8, "0"c))
+            byt3 = CLng(LongEx.Parse(CLng(ipOctets(2))).ToBinary(8, "0"c))
+            byt4 = CLng(LongEx.Parse(CLng(ipOctets(3))).ToBinary(8, "0"c))
 
             ' The fourth octet's bits go first in the 32-character string and the first
             ' octet's bits go last. The first octet therefore lands in the lowest eight bits,
@@ -525,15 +525,15 @@ Public Class IPAddress
             "." & ((ip_Address >> 16) And 255).ToString(System.Globalization.CultureInfo.InvariantCulture) & _
             "." & ((ip_Address >> 24) And 255).ToString(System.Globalization.CultureInfo.InvariantCulture)
         Dim netInfo As New NetworkTypes.IPv4NetworkInfo
-        Dim netAddress1 As Long = 0
-        Dim netAddress2 As Long = 0
-        Dim netAddress3 As Long = 0
-        Dim netAddress4 As Long = 0
-        Dim ipStringSeparator As New ArrayList(ipString.Split(".".ToCharArray))
-        Dim ipByt1 As Integer = CInt(ipStringSeparator(0))
-        Dim ipByt2 As Integer = CInt(ipStringSeparator(1))
-        Dim ipByt3 As Integer = CInt(ipStringSeparator(2))
-        Dim ipByt4 As Integer = CInt(ipStringSeparator(3))
+        Dim broadcastByt1 As Long = 0
+        Dim broadcastByt2 As Long = 0
+        Dim broadcastByt3 As Long = 0
+        Dim broadcastByt4 As Long = 0
+        Dim ipOctets As New ArrayList(ipString.Split(".".ToCharArray))
+        Dim ipByt1 As Integer = CInt(ipOctets(0))
+        Dim ipByt2 As Integer = CInt(ipOctets(1))
+        Dim ipByt3 As Integer = CInt(ipOctets(2))
+        Dim ipByt4 As Integer = CInt(ipOctets(3))
         Dim smNum As Integer
         Dim smByt1 As Long
         Dim smByt2 As Long
@@ -549,29 +549,29 @@ Public Class IPAddress
         ' the mask right one bit and sets the top bit, so the ones fill from bit 31 downward.
         For smNum = 0 To smNumber - 1
             sm = sm >> 1
-            sm = sm + "&H0x80000000"
+            sm = sm + &H80000000L
         Next
 
         ' smByt4 holds the mask's top byte. That is why smByt4 is paired with the first octet
         ' and smByt1 with the last octet below.
-        smByt1 = sm And "&H0xFF"
-        smByt2 = (sm >> 8) And "&H0xFF"
-        smByt3 = (sm >> 16) And "&H0xFF"
-        smByt4 = (sm >> 24) And "&H0xFF"
-        networkByt1 = (ipByt1 And "&H0xFF") And (smByt4 And "&H0xFF")
-        networkByt2 = (ipByt2 And "&H0xFF") And (smByt3 And "&H0xFF")
-        networkByt3 = (ipByt3 And "&H0xFF") And (smByt2 And "&H0xFF")
-        networkByt4 = (ipByt4 And "&H0xFF") And (smByt1 And "&H0xFF")
-        netAddress1 = ((ipByt1 And "&H0xFF") Or (Not smByt4 And "&H0xFF"))
-        netAddress2 = ((ipByt2 And "&H0xFF") Or (Not smByt3 And "&H0xFF"))
-        netAddress3 = ((ipByt3 And "&H0xFF") Or (Not smByt2 And "&H0xFF"))
-        netAddress4 = ((ipByt4 And "&H0xFF") Or (Not smByt1 And "&H0xFF"))
+        smByt1 = sm And &HFF
+        smByt2 = (sm >> 8) And &HFF
+        smByt3 = (sm >> 16) And &HFF
+        smByt4 = (sm >> 24) And &HFF
+        networkByt1 = (ipByt1 And &HFF) And (smByt4 And &HFF)
+        networkByt2 = (ipByt2 And &HFF) And (smByt3 And &HFF)
+        networkByt3 = (ipByt3 And &HFF) And (smByt2 And &HFF)
+        networkByt4 = (ipByt4 And &HFF) And (smByt1 And &HFF)
+        broadcastByt1 = ((ipByt1 And &HFF) Or (Not smByt4 And &HFF))
+        broadcastByt2 = ((ipByt2 And &HFF) Or (Not smByt3 And &HFF))
+        broadcastByt3 = ((ipByt3 And &HFF) Or (Not smByt2 And &HFF))
+        broadcastByt4 = ((ipByt4 And &HFF) Or (Not smByt1 And &HFF))
         netInfo.NetworkAddress = CStr(networkByt1) & "." & CStr(networkByt2) & "." & CStr(networkByt3) & "." & CStr(networkByt4)
         netInfo.FirstIP = CStr(networkByt1) & "." & _
                             CStr(networkByt2) & "." & _
                             CStr(networkByt3) & "." & _
                             CStr(networkByt4 + 1)
-        netInfo.BroadcastAddress = CStr(netAddress1) & "." & CStr(netAddress2) & "." & CStr(netAddress3) & "." & CStr(netAddress4)
+        netInfo.BroadcastAddress = CStr(broadcastByt1) & "." & CStr(broadcastByt2) & "." & CStr(broadcastByt3) & "." & CStr(broadcastByt4)
 
         ' For masks longer than /30, LastIP is given the same text as FirstIP instead of
         ' broadcast minus one.
@@ -581,10 +581,10 @@ Public Class IPAddress
                                 CStr(networkByt3) & "." & _
                                 CStr(networkByt4 + 1)
         Else
-            netInfo.LastIP = CStr(netAddress1) & "." & _
-                                CStr(netAddress2) & "." & _
-                                CStr(netAddress3) & "." & _
-                                CStr(netAddress4 - 1)
+            netInfo.LastIP = CStr(broadcastByt1) & "." & _
+                                CStr(broadcastByt2) & "." & _
+                                CStr(broadcastByt3) & "." & _
+                                CStr(broadcastByt4 - 1)
         End If
 
         Return netInfo
