@@ -67,7 +67,7 @@ Public Class BinaryEx
 
     Public Overridable Function ToOctal() As String
         Try
-            ToOctal = Convert.ToString(Convert.ToInt64(b_Value, 2), 8).ToString
+            ToOctal = Convert.ToString(Convert.ToInt64(b_Value, 2), 8)
         Catch ex As Exception
             Throw New Exception(ex.Message)
         End Try

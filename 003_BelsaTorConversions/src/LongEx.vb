@@ -50,7 +50,7 @@ Public Class LongEx
 
     Public Overridable Function ToOctal() As String
         Try
-            Return Convert.ToString(CLng(l_Value), 8).ToString
+            Return Convert.ToString(CLng(l_Value), 8)
         Catch ex As Exception
             Throw New Exception(ex.Message)
         End Try

@@ -180,7 +180,7 @@ Public Overridable Function ToLong() As Long
         Dim sm_Octet3 As Long = CLng(LongEx.Parse(sm_Octets(2)).ToBinary(8, "0"c))
         Dim sm_Octet4 As Long = CLng(LongEx.Parse(sm_Octets(3)).ToBinary(8, "0"c))
 
-        Return BinaryEx.Parse(CType(sm_Octet1.ToString.PadLeft(8, "0"), String) & CType(sm_Octet2.ToString.PadLeft(8, "0"), String) & CType(sm_Octet3.ToString.PadLeft(8, "0"), String) & CType(sm_Octet4.ToString.PadLeft(8, "0"), String)).ToLong
+        Return BinaryEx.Parse(sm_Octet1.ToString.PadLeft(8, "0") & sm_Octet2.ToString.PadLeft(8, "0") & sm_Octet3.ToString.PadLeft(8, "0") & sm_Octet4.ToString.PadLeft(8, "0")).ToLong
 
     Catch ex As Exception
 
@@ -198,12 +198,12 @@ Public Overridable Function ToOctal(Optional ByVal PadLeft As Integer = 4, Optio
     Try
 
         Dim sm_Octets As ArrayList = New ArrayList(CType(sm_Value, String).Split(".".ToCharArray()))
-        Dim sm_Octet1 As String = CType(LongEx.Parse(sm_Octets(0)).ToOctal, String).PadLeft(2, "0"c).ToLower
-        Dim sm_Octet2 As String = CType(LongEx.Parse(sm_Octets(1)).ToOctal, String).PadLeft(2, "0"c).ToLower
-        Dim sm_Octet3 As String = CType(LongEx.Parse(sm_Octets(2)).ToOctal, String).PadLeft(2, "0"c).ToLower
-        Dim sm_Octet4 As String = CType(LongEx.Parse(sm_Octets(3)).ToOctal, String).PadLeft(2, "0"c).ToLower
+        Dim sm_Octet1 As String = LongEx.Parse(sm_Octets(0)).ToOctal.PadLeft(2, "0"c).ToLower
+        Dim sm_Octet2 As String = LongEx.Parse(sm_Octets(1)).ToOctal.PadLeft(2, "0"c).ToLower
+        Dim sm_Octet3 As String = LongEx.Parse(sm_Octets(2)).ToOctal.PadLeft(2, "0"c).ToLower
+        Dim sm_Octet4 As String = LongEx.Parse(sm_Octets(3)).ToOctal.PadLeft(2, "0"c).ToLower
 
-        Return CType(CType(sm_Octet1, String).PadLeft(PadLeft, PadChar) & separatorChar & CType(sm_Octet2, String).PadLeft(PadLeft, PadChar) & separatorChar & CType(sm_Octet3, String).PadLeft(PadLeft, PadChar) & separatorChar & CType(sm_Octet4, String).PadLeft(PadLeft, PadChar), String)
+        Return sm_Octet1.PadLeft(PadLeft, PadChar) & separatorChar & sm_Octet2.PadLeft(PadLeft, PadChar) & separatorChar & sm_Octet3.PadLeft(PadLeft, PadChar) & separatorChar & sm_Octet4.PadLeft(PadLeft, PadChar)
 
     Catch ex As Exception
 
@@ -221,12 +221,12 @@ Public Overridable Function ToBinary(Optional ByVal PadLeft As Integer = 8, Opti
     Try
 
         Dim sm_Octets As ArrayList = New ArrayList(CType(sm_Value, String).Split(".".ToCharArray()))
-        Dim sm_Octet1 As String = CType(LongEx.Parse(sm_Octets(0)).ToBinary(8, "0"c), String).PadLeft(PadLeft, PadChar)
-        Dim sm_Octet2 As String = CType(LongEx.Parse(sm_Octets(1)).ToBinary(8, "0"c), String).PadLeft(PadLeft, PadChar)
-        Dim sm_Octet3 As String = CType(LongEx.Parse(sm_Octets(2)).ToBinary(8, "0"c), String).PadLeft(PadLeft, PadChar)
-        Dim sm_Octet4 As String = CType(LongEx.Parse(sm_Octets(3)).ToBinary(8, "0"c), String).PadLeft(PadLeft, PadChar)
+        Dim sm_Octet1 As String = LongEx.Parse(sm_Octets(0)).ToBinary(8, "0"c).PadLeft(PadLeft, PadChar)
+        Dim sm_Octet2 As String = LongEx.Parse(sm_Octets(1)).ToBinary(8, "0"c).PadLeft(PadLeft, PadChar)
+        Dim sm_Octet3 As String = LongEx.Parse(sm_Octets(2)).ToBinary(8, "0"c).PadLeft(PadLeft, PadChar)
+        Dim sm_Octet4 As String = LongEx.Parse(sm_Octets(3)).ToBinary(8, "0"c).PadLeft(PadLeft, PadChar)
 
-        Return CType(sm_Octet1 & separatorChar & sm_Octet2 & separatorChar & sm_Octet3 & separatorChar & sm_Octet4, String)
+        Return sm_Octet1 & separatorChar & sm_Octet2 & separatorChar & sm_Octet3 & separatorChar & sm_Octet4
 
     Catch ex As Exception
 
@@ -240,12 +240,12 @@ Public Overridable Function ToHex(Optional ByVal separatorChar As String = "") A
     Try
 
         Dim sm_Octets As ArrayList = New ArrayList(CType(sm_Value, String).Split(".".ToCharArray()))
-        Dim sm_Octet1 As String = CType(LongEx.Parse(sm_Octets(0)).ToHex, String).PadLeft(2, "0"c).ToLower
-        Dim sm_Octet2 As String = CType(LongEx.Parse(sm_Octets(1)).ToHex, String).PadLeft(2, "0"c).ToLower
-        Dim sm_Octet3 As String = CType(LongEx.Parse(sm_Octets(2)).ToHex, String).PadLeft(2, "0"c).ToLower
-        Dim sm_Octet4 As String = CType(LongEx.Parse(sm_Octets(3)).ToHex, String).PadLeft(2, "0"c).ToLower
+        Dim sm_Octet1 As String = LongEx.Parse(sm_Octets(0)).ToHex.PadLeft(2, "0"c).ToLower
+        Dim sm_Octet2 As String = LongEx.Parse(sm_Octets(1)).ToHex.PadLeft(2, "0"c).ToLower
+        Dim sm_Octet3 As String = LongEx.Parse(sm_Octets(2)).ToHex.PadLeft(2, "0"c).ToLower
+        Dim sm_Octet4 As String = LongEx.Parse(sm_Octets(3)).ToHex.PadLeft(2, "0"c).ToLower
 
-        Return CType(sm_Octet1 & separatorChar & sm_Octet2 & separatorChar & sm_Octet3 & separatorChar & sm_Octet4, String)
+        Return sm_Octet1 & separatorChar & sm_Octet2 & separatorChar & sm_Octet3 & separatorChar & sm_Octet4
 
     Catch ex As Exception
 
