@@ -40,10 +40,9 @@ Partial Public Class frm_main
             ' the section name selecting the subnet calculator.
             spnl_textboxitem_ipv4_dotted_decimal_TextChanged("spnl_moreitem_main_ipv4_subnet_calculator", Nothing)
         Else
-            Dim spnl_comboitem_general_ipv4_address_maximum_subnets As New SensePanelComboItem("spnl_comboitem_general_ipv4_address_maximum_subnets")
             ' sender is the combo the user changed, and its SelectedValue is copied to the
             ' CIDR-linked fields.
-            spnl_comboitem_general_ipv4_address_maximum_subnets = sender
+            Dim spnl_comboitem_general_ipv4_address_maximum_subnets As SensePanelComboItem = sender
             ' In CIDR mode the linked set is different: netmask, mask bits, wildcard mask and
             ' maximum addresses.
             RemoveHandler spnl_comboitem_ipv4_address_cidr_netmask.OnSelectedValueChanged, AddressOf spnl_comboitem_ipv4_address_cidr_netmask_OnSelectedValueChanged
@@ -67,8 +66,7 @@ Partial Public Class frm_main
     ''' detached in place of maximum addresses.
     ''' </summary>
     Public Sub spnl_comboitem_ipv4_address_maximum_addresses_OnSelectedValueChanged(ByVal sender As Object, ByVal value As Object)
-        Dim spnl_comboitem_general_ipv4_address_maximum_addresses As New SensePanelComboItem("spnl_comboitem_general_ipv4_address_maximum_addresses")
-        spnl_comboitem_general_ipv4_address_maximum_addresses = sender
+        Dim spnl_comboitem_general_ipv4_address_maximum_addresses As SensePanelComboItem = sender
         RemoveHandler spnl_comboitem_ipv4_address_cidr_netmask.OnSelectedValueChanged, AddressOf spnl_comboitem_ipv4_address_cidr_netmask_OnSelectedValueChanged
         RemoveHandler spnl_comboitem_ipv4_address_mask_bits.OnSelectedValueChanged, AddressOf spnl_comboitem_ipv4_address_mask_bits_OnSelectedValueChanged
         RemoveHandler spnl_comboitem_ipv4_address_wildcard_mask.OnSelectedValueChanged, AddressOf spnl_comboitem_ipv4_address_wildcard_mask_OnSelectedValueChanged
@@ -134,8 +132,6 @@ Partial Public Class frm_main
             LocalFree(mReplyData)
             Exit Sub
         End Try
-        Dim DestinationAddress As UInteger
-        DestinationAddress = dwAddress
         Dim ReplySize As UInteger
 
 
@@ -146,7 +142,7 @@ Partial Public Class frm_main
             ' Data_Value.
             ReplySize = IcmpSendEcho( _
             h, _
-            DestinationAddress, _
+            dwAddress, _
             mRequestData, _
             CType(mRequestData.Length, Short), _
             IntPtr.Zero, _

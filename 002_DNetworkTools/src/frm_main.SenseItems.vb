@@ -96,8 +96,7 @@ Partial Public Class frm_main
     ''' addresses.
     ''' </summary>
     Public Sub spnl_comboitem_ipv4_address_cidr_netmask_OnSelectedValueChanged(ByVal sender As Object, ByVal value As Object)
-        Dim spnl_comboitem_general_ipv4_address_cidr_netmask As New SensePanelComboItem("spnl_comboitem_general_ipv4_address_cidr_netmask")
-        spnl_comboitem_general_ipv4_address_cidr_netmask = CType(sender, SensePanelComboItem)
+        Dim spnl_comboitem_general_ipv4_address_cidr_netmask As SensePanelComboItem = CType(sender, SensePanelComboItem)
 
         RemoveHandler spnl_comboitem_ipv4_address_mask_bits.OnSelectedValueChanged, AddressOf spnl_comboitem_ipv4_address_mask_bits_OnSelectedValueChanged
         RemoveHandler spnl_comboitem_ipv4_address_wildcard_mask.OnSelectedValueChanged, AddressOf spnl_comboitem_ipv4_address_wildcard_mask_OnSelectedValueChanged
@@ -146,10 +145,9 @@ Partial Public Class frm_main
 
             spnl_textboxitem_ipv4_dotted_decimal_TextChanged("spnl_moreitem_main_ipv4_subnet_calculator", Nothing)
         Else
-            Dim spnl_comboitem_general_ipv4_address_mask_bits As New SensePanelComboItem("spnl_comboitem_general_ipv4_address_mask_bits")
             ' The sender must be a SensePanelComboItem. CType throws InvalidCastException for any
             ' other type.
-            spnl_comboitem_general_ipv4_address_mask_bits = CType(sender, SensePanelComboItem)
+            Dim spnl_comboitem_general_ipv4_address_mask_bits As SensePanelComboItem = CType(sender, SensePanelComboItem)
 
             RemoveHandler spnl_comboitem_ipv4_address_cidr_netmask.OnSelectedValueChanged, AddressOf spnl_comboitem_ipv4_address_cidr_netmask_OnSelectedValueChanged
             RemoveHandler spnl_comboitem_ipv4_address_wildcard_mask.OnSelectedValueChanged, AddressOf spnl_comboitem_ipv4_address_wildcard_mask_OnSelectedValueChanged
@@ -237,8 +235,7 @@ Partial Public Class frm_main
                 ' calculation runs whichever class combo changed.
                 spnl_textboxitem_ipv4_dotted_decimal_TextChanged("spnl_moreitem_main_ipv4_subnet_calculator", Nothing)
             Else
-                Dim spnl_comboitem_general_ipv4_address_wildcard_mask As New SensePanelComboItem("spnl_comboitem_general_ipv4_address_wildcard_mask")
-                spnl_comboitem_general_ipv4_address_wildcard_mask = CType(sender, SensePanelComboItem)
+                Dim spnl_comboitem_general_ipv4_address_wildcard_mask As SensePanelComboItem = CType(sender, SensePanelComboItem)
 
                 RemoveHandler spnl_comboitem_ipv4_address_cidr_netmask.OnSelectedValueChanged, AddressOf spnl_comboitem_ipv4_address_cidr_netmask_OnSelectedValueChanged
                 RemoveHandler spnl_comboitem_ipv4_address_mask_bits.OnSelectedValueChanged, AddressOf spnl_comboitem_ipv4_address_mask_bits_OnSelectedValueChanged

@@ -369,11 +369,9 @@ Partial Public Class frm_main
     ''' </summary>
     Public Sub spnl_comboitem_ipv4_address_names_OnSelectedValueChanged(ByVal sender As Object, ByVal value As Object)
 
-        Dim IPClassDetails = New BelsaTor.Net.NetworkTypes.IPv4ClassDetails
-
         ' value is matched to an IPv4ClassNames name, ignoring case. A value with no matching name
         ' makes Enum.Parse throw.
-        IPClassDetails = IPAddress.GetIPv4ClassDetail([Enum].Parse(GetType(BelsaTor.Net.NetworkTypes.IPv4ClassNames), value, True))
+        Dim IPClassDetails As BelsaTor.Net.NetworkTypes.IPv4ClassDetails = IPAddress.GetIPv4ClassDetail([Enum].Parse(GetType(BelsaTor.Net.NetworkTypes.IPv4ClassNames), value, True))
 
         spnl_textboxitem_ipv4_address_address_default.Text = IPClassDetails.IPAddressDefault
         spnl_textboxitem_ipv4_address_address_range.Text = IPClassDetails.IPAddressRangeDefault
