@@ -154,11 +154,11 @@ Partial Public Class frm_main
             ICMP_Status = 0
             If ReplySize = 0 Then
                 ICMP_Status = GetLastError()
-                If ICMP_Status <> 11010 Then
+                If ICMP_Status <> IPStatus.TimedOut Then
                     spnl_textboxitem_ipv4_ping_results.Text += vbCrLf + "Error: " & CType(ICMP_Status, IPStatus).ToString()
                 End If
             End If
-            ' Status 11010 is reported as a timeout and any other failure as its error above. Only
+            ' A time-out is reported as such and any other failure as its error above. Only
             ' a reply prints the fields read from the reply buffer.
             If ICMP_Status = 0 Then
                 spnl_textboxitem_ipv4_ping_results.Text += vbCrLf + String.Format( _
@@ -166,7 +166,7 @@ Partial Public Class frm_main
                                                     ICMP_REPLY.RoundTripTime, _
                                                     ICMP_REPLY.DataSize, _
                                                     ICMP_REPLY.Ttl)
-            ElseIf ICMP_Status = 11010 Then
+            ElseIf ICMP_Status = IPStatus.TimedOut Then
                 spnl_textboxitem_ipv4_ping_results.Text += vbCrLf + "Request timed out"
 
             End If
